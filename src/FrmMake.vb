@@ -1,0 +1,76 @@
+Imports System.IO
+Imports System.Text
+
+Public Class FrmMake
+
+    ''' <summary>
+    ''' Pairs every nonblank line of TextBox1 with every nonblank line of TextBox2, joined by a
+    ''' space, with terms in the outer loop; 2 terms and 3 markers give 6 lines grouped by term.
+    ''' </summary>
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim l, L1, L2, k As Integer
+        Dim KeyList As String
+        Dim Li1() As String
+        Dim Li2() As String
+        KeyList = ""
+        ' A trailing CRLF leaves an empty last element, which the blank checks skip; lines holding
+        ' only spaces are kept.
+        Li1 = Split(TextBox1.Text, vbCrLf)
+        Li2 = Split(TextBox2.Text, vbCrLf)
+        L1 = 0
+        For l = L1 To UBound(Li1)
+            If Li1(l) <> "" Then
+                L2 = 0
+                For k = L2 To UBound(Li2)
+                    If Li2(k) <> "" Then
+                        ' The first entry gets no CRLF before it, so the list has no blank leading
+                        ' line.
+                        If KeyList = "" Then
+                            KeyList = Li1(l) & " " & Li2(k)
+                        Else
+                            KeyList = KeyList & vbCrLf & Li1(l) & " " & Li2(k)
+                        End If
+                    End If
+                Next k
+            End If
+        Next l
+        ' Replaces anything already in KeyWordsList, including hand edits.
+        Me.KeyWordsList.Text = KeyList
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ToTxt()
+    End Sub
+
+    Private Sub ToTxt()
+        ' Any failing step is passed over and the following steps still run.
+        On Error Resume Next
+        Dim File As System.IO.Stream
+        Dim objIni As SaveFileDialog = New SaveFileDialog
+        objIni.Title = "保存为文本格式..."
+        objIni.Filter = "保存为Txt文本(*txt)|*.txt"
+        objIni.FilterIndex = 0
+        objIni.RestoreDirectory = True
+        objIni.FileName = "搜索关键词列表"
+        ' Cancel leaves the form open; otherwise it closes after writing.
+        If objIni.ShowDialog = DialogResult.Cancel Then
+            Exit Sub
+        End If
+        File = objIni.OpenFile()
+        ' GetEncoding(0) gives the system's default ANSI code page, and WriteLine adds a final
+        ' CRLF.
+        Dim sw As StreamWriter = New StreamWriter(File, Encoding.GetEncoding(0))
+        Dim str, temp As String
+        str = ""
+        temp = ""
+        temp = KeyWordsList.Text
+        sw.WriteLine(temp)
+        sw.Close()
+        File.Close()
+        Me.Close()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+End Class
