@@ -11,7 +11,6 @@ Public Class SumGetCls
 
         Dim Enc As Encoding = GetEnc(Charset)
         Dim Req As HttpWebRequest = CType(WebRequest.Create(Url), HttpWebRequest)
-        Req.UserAgent = "Mozilla/4.0 (compatible; MSIE 8.0; Windows NT 6.1)"
         If Cookies <> "" Then Req.Headers("Cookie") = Cookies
         If Referer <> "" Then Req.Referer = Referer
 
@@ -34,7 +33,6 @@ Public Class SumGetCls
 
         Dim Enc As Encoding = GetEnc(Charset)
         Dim Req As HttpWebRequest = CType(WebRequest.Create(Url), HttpWebRequest)
-        Req.UserAgent = "Mozilla/4.0 (compatible; MSIE 8.0; Windows NT 6.1)"
         If TimeOut > 0 Then Req.Timeout = TimeOut
         If Referer <> "" Then Req.Referer = Referer
         If Not CookieCon Is Nothing Then Req.CookieContainer = CookieCon
@@ -88,14 +86,13 @@ Public Class SumGetCls
         GetRegexString = ""
         If Str = "" Then Exit Function
 
-        Dim Mc As MatchCollection = Regex.Matches(Str, Pattern)
-        Dim Arr(Mc.Count - 1) As String
-        Dim i As Integer
-        For i = 0 To Mc.Count - 1
-            Arr(i) = Mc(i).Value
+        Dim Arr As New List(Of String)
+        Dim M As Match
+        For Each M In Regex.Matches(Str, Pattern)
+            Arr.Add(M.Value)
         Next
 
-        GetRegexString = Join(Arr, vbCrLf)
+        GetRegexString = String.Join(vbCrLf, Arr)
     End Function
 
     '去掉HTML标签
