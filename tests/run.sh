@@ -2,7 +2,9 @@
 # Builds the program, its stand-ins and the tests, then runs the tests under Mono and Xvfb.
 set -e
 cd "$(dirname "$0")/.."
+dotnet build stubs/WebStub/WebStub.vbproj -nologo -v q
 dotnet build tests/BraveLin.Tests.vbproj -nologo -v q
+bash stubs/cert.sh
 cd tests/bin/Debug/net48
 set +e
 MONO_IOMAP=all xvfb-run -a mono xunit.console.exe BraveLin.Tests.dll -noappdomain -parallel none | tee /tmp/bravelin-tests.log
