@@ -46,14 +46,14 @@ Public Class FrmGet
     Delegate Sub AddItemCallback(ByVal StrType As String, ByVal Str1 As String, ByVal Str2 As String)
     ''' <summary>
     ''' Entry point for every change to FrmMain. On a non-UI thread it calls itself again through
-    ''' Me.Invoke, which is synchronous, so the worker waits until the UI thread has finished the
-    ''' update.
+    ''' TextBox1.Invoke, which is synchronous, so the worker waits until the UI thread has finished the
+    ''' update. Once the form is closed that Invoke fails and the update is dropped.
     ''' </summary>
     Private Sub AddItem(ByVal StrType As String, ByVal Str1 As String, ByVal Str2 As String)
         On Error Resume Next
         If Me.TextBox1.InvokeRequired Then
             Dim d As New AddItemCallback(AddressOf AddItem)
-            Me.Invoke(d, New Object() {StrType, Str1, Str2})
+            Me.TextBox1.Invoke(d, New Object() {StrType, Str1, Str2})
         Else
             Select Case StrType
                 Case "状态"
@@ -256,6 +256,9 @@ Public Class FrmGet
 
         Dim i As Integer
         For i = TxtRows To UBoundNum
+            ' Stop clears the flag: under Mono the abort in FormClosing does not end a thread that
+            ' runs under On Error Resume Next.
+            If StopSearchTrue = False Then Exit Sub
             Dim Str As String = NZ(i)
             If Str <> "" Then
                 Call SearchKeyWord(Str)
@@ -285,6 +288,7 @@ Public Class FrmGet
         ' Baidu, for example, starts at 0 with step 10, so T_GetMaxPage=5 fetches pages 0, 10, 20,
         ' 30, 40 and 50. An engine with start 1 and step 1 fetches pages 1 to 5.
         For i = Pages To T_GetMaxPage * PageSetpNum Step PageSetpNum
+            If StopSearchTrue = False Then Exit Sub
             Dim surl As String = Replace(UrlStr, "{page}", CStr(i))
             Call AddItem("状态", Str & vbCrLf, surl)
             Dim sumgetcls1 As New SumGetCls

@@ -58,7 +58,7 @@ Public Class FrmGet2
         On Error Resume Next
         If TextBox1.InvokeRequired Then '要实现多线程安全地调用控件必须加入的代码
             Dim Add As New AddItemCallback(AddressOf AddItem)
-            Invoke(Add, StrType, Str1, Str2) '通过再次调用自己解决多线程安全问题
+            TextBox1.Invoke(Add, StrType, Str1, Str2) '通过再次调用自己解决多线程安全问题
         Else
             Select Case StrType
                 Case "状态"

@@ -99,19 +99,21 @@ Public Class JobTests
 
     <Fact>
     Public Sub StopEndsRunningJobAndReenablesStart()
-        PageList("http://shop.example/list_{page}.html", 1, 3, True)
+        M.KeyWordFilePath.Text = KeywordFile("上海 服装公司 手机号码", "杭州 茶叶公司")
+        M.SelectType.SelectedIndex = 2
         M.SleepPages.Value = 0
         M.SleepTimes.Value = 2
-        M.TabControl1.SelectedIndex = 1
+        M.TabControl1.SelectedIndex = 0
         M.ToolStripButton2.PerformClick()
         Assert.True(Pump(Function() M.TextBox1.Text.Contains("暂停")))
+        Dim listed As Integer = M.ListView1.Items.Count
         M.ToolStripButton3.PerformClick()
         Assert.True(M.ToolStripButton2.Enabled)
         Assert.False(M.ToolStripButton3.Enabled)
         Assert.False(Mod_Main.StopSearchTrue)
-        Pump(Function() False, 4)
+        Pump(Function() False, 5)
         Assert.DoesNotContain("任务搜索完成", M.TextBox1.Text)
-        Assert.Equal(1, M.ListView1.Items.Count)
+        Assert.Equal(listed, M.ListView1.Items.Count)
     End Sub
 
     <Fact>
