@@ -22,5 +22,7 @@ Public Class StubFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Stub.Kill()
+        ' Mono crashes at exit when it finalizes a form that was left open.
+        Forms.FrmMain.Close()
     End Sub
 End Class
