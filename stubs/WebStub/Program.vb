@@ -17,23 +17,11 @@ Module Program
     Private Cert As X509Certificate2
     Private SiteSet As Sites
 
-    ''' <summary>Usage: mono WebStub.exe PORT [STUBS_DIR] [PFX_FILE]</summary>
-    Function Main(args As String()) As Integer
-        If args.Length < 1 Then
-            Console.Error.WriteLine("usage: mono WebStub.exe PORT [STUBS_DIR] [PFX_FILE]")
-            Return 2
-        End If
+    ''' <summary>Usage: mono WebStub.exe PORT STUBS_DIR</summary>
+    Sub Main(args As String())
         Dim port As Integer = Integer.Parse(args(0))
-        ' By default the stubs folder is four levels above the exe (stubs/WebStub/bin/Debug/net48).
-        Dim stubsDir As String = If(args.Length > 1, args(1),
-            Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
-        stubsDir = Path.GetFullPath(stubsDir)
-        Dim pfx As String = If(args.Length > 2, args(2), Path.Combine(stubsDir, "certs", "webstub.pfx"))
-        If File.Exists(pfx) Then
-            Cert = New X509Certificate2(pfx, "webstub")
-        Else
-            Console.Error.WriteLine("webstub: no certificate at " & pfx & ", https is refused (run stubs/cert.sh)")
-        End If
+        Dim stubsDir As String = Path.GetFullPath(args(1))
+        Cert = New X509Certificate2(Path.Combine(stubsDir, "certs", "webstub.pfx"), "webstub")
         SiteSet = New Sites(stubsDir)
 
         Dim listener As New TcpListener(IPAddress.Loopback, port)
@@ -45,7 +33,7 @@ Module Program
             worker.IsBackground = True
             worker.Start()
         Loop
-    End Function
+    End Sub
 
     Private Sub Serve(client As TcpClient)
         Dim what As String = ""
@@ -59,10 +47,6 @@ Module Program
                 what = req.Method & " " & req.Target & ": "
                 If req.Method = "CONNECT" Then
                     Dim host As String = HostOf(req.Target)
-                    If Cert Is Nothing Then
-                        WriteResponse(stream, 502, "text/plain; charset=utf-8", Encoding.UTF8.GetBytes("no certificate"))
-                        Return
-                    End If
                     Dim ok As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 200 Connection Established" & vbCrLf & vbCrLf)
                     stream.Write(ok, 0, ok.Length)
                     stream.Flush()
@@ -71,16 +55,14 @@ Module Program
                         Dim inner As Request = ReadRequest(ssl)
                         If inner IsNot Nothing Then Answer(ssl, "https", host, inner)
                     End Using
-                ElseIf req.Target.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Then
+                Else
                     ' Absolute form: the proxy request. Authority and path are split by hand so
                     ' nothing in the query is re-escaped.
-                    Dim rest As String = req.Target.Substring(7)
+                    Dim rest As String = req.Target.Substring(req.Target.IndexOf("//") + 2)
                     Dim slash As Integer = rest.IndexOf("/"c)
                     Dim authority As String = If(slash < 0, rest, rest.Substring(0, slash))
                     Dim pathQuery As String = If(slash < 0, "/", rest.Substring(slash))
-                    Answer(stream, "http", HostOf(authority), New Request With {.Method = req.Method, .Target = pathQuery, .Host = req.Host})
-                Else
-                    Answer(stream, "http", HostOf(req.Host), req)
+                    Answer(stream, "http", HostOf(authority), New Request With {.Method = req.Method, .Target = pathQuery})
                 End If
             End Using
         Catch ex As Exception
@@ -105,12 +87,11 @@ Module Program
     Private Class Request
         Public Method As String
         Public Target As String
-        Public Host As String
     End Class
 
     ''' <summary>
-    ''' Reads the request line and headers (up to the blank line) and skips a body that has a
-    ''' Content-Length. Returns Nothing when the client sent nothing usable.
+    ''' Reads the request line and headers, up to the blank line. Returns Nothing when the client
+    ''' sent nothing usable.
     ''' </summary>
     Private Function ReadRequest(stream As Stream) As Request
         Dim buf As New MemoryStream()
@@ -120,26 +101,10 @@ Module Program
             If b < 0 Then Return Nothing
             buf.WriteByte(CByte(b))
             last4 = (last4 << 8) Or b
-            If last4 = &HD0A0D0A Then Exit Do
-            If buf.Length > 65536 Then Return Nothing
-        Loop
-        Dim lines As String() = Encoding.UTF8.GetString(buf.ToArray()).Split(New String() {vbCrLf}, StringSplitOptions.None)
-        Dim first As String() = lines(0).Split(" "c)
+        Loop Until last4 = &HD0A0D0A
+        Dim first As String() = Encoding.UTF8.GetString(buf.ToArray()).Split(" "c)
         If first.Length < 2 Then Return Nothing
-        Dim req As New Request With {.Method = first(0).ToUpperInvariant(), .Target = first(1), .Host = ""}
-        Dim bodyLength As Integer = 0
-        For Each line As String In lines
-            Dim colon As Integer = line.IndexOf(":"c)
-            If colon <= 0 Then Continue For
-            Dim name As String = line.Substring(0, colon).Trim().ToLowerInvariant()
-            Dim value As String = line.Substring(colon + 1).Trim()
-            If name = "host" Then req.Host = value
-            If name = "content-length" Then Integer.TryParse(value, bodyLength)
-        Next
-        For i As Integer = 1 To Math.Min(bodyLength, 1048576)
-            If stream.ReadByte() < 0 Then Exit For
-        Next
-        Return req
+        Return New Request With {.Method = first(0).ToUpperInvariant(), .Target = first(1)}
     End Function
 
     Private Sub WriteResponse(stream As Stream, status As Integer, contentType As String, body As Byte())

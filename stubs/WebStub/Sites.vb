@@ -72,32 +72,21 @@ Public Class Sites
     Private Function Lookup(mobile As String) As String
         Dim sb As New StringBuilder()
         sb.Append("<html><head><meta charset=""utf-8""><title>手机号码归属地查询</title></head>" & vbCrLf & "<body>" & vbCrLf)
-        mobile = mobile.Trim()
-        Dim digits As Boolean = mobile.Length >= 7
-        For Each c As Char In mobile
-            If c < "0"c OrElse c > "9"c Then digits = False
+        Dim segment As String = Left(mobile, 7)
+        Dim row As String() = Nothing
+        For Each line As String In File.ReadAllLines(SegmentsFile, Encoding.UTF8)
+            Dim f As String() = line.Split(New Char() {" "c, ChrW(9)}, StringSplitOptions.RemoveEmptyEntries)
+            If f.Length >= 4 AndAlso f(0) = segment Then row = f
         Next
-        If Not digits Then
-            sb.Append("<p>请输入正确的手机号码。</p>" & vbCrLf)
+        sb.Append("<table width=""600"" border=""1"" align=""center"">" & vbCrLf)
+        sb.Append("<tr><td width=""138"" align=""center"">您查询的手机号码</TD><td>" & E(mobile) & "</TD></TR>" & vbCrLf)
+        If row Is Nothing Then
+            sb.Append("<tr><td colspan=""2"">没有找到号段 " & E(segment) & " 的归属地信息。</TD></TR>" & vbCrLf)
         Else
-            Dim segment As String = mobile.Substring(0, 7)
-            Dim row As String() = Nothing
-            If File.Exists(SegmentsFile) Then
-                For Each line As String In File.ReadAllLines(SegmentsFile, Encoding.UTF8)
-                    Dim f As String() = line.Split(New Char() {" "c, ChrW(9)}, StringSplitOptions.RemoveEmptyEntries)
-                    If f.Length >= 4 AndAlso f(0) = segment Then row = f
-                Next
-            End If
-            sb.Append("<table width=""600"" border=""1"" align=""center"">" & vbCrLf)
-            sb.Append("<tr><td width=""138"" align=""center"">您查询的手机号码</TD><td>" & E(mobile) & "</TD></TR>" & vbCrLf)
-            If row Is Nothing Then
-                sb.Append("<tr><td colspan=""2"">没有找到号段 " & E(segment) & " 的归属地信息。</TD></TR>" & vbCrLf)
-            Else
-                sb.Append("<tr><td width=""138"" align=""center"">卡号归属地</TD><td>" & E(row(1)) & "&nbsp;" & E(row(2)) & "</TD></TR>" & vbCrLf)
-                sb.Append("<tr><td>卡&nbsp;类&nbsp;型</TD><td>" & E(row(3)) & "</TD></TR>" & vbCrLf)
-            End If
-            sb.Append("</table>" & vbCrLf)
+            sb.Append("<tr><td width=""138"" align=""center"">卡号归属地</TD><td>" & E(row(1)) & "&nbsp;" & E(row(2)) & "</TD></TR>" & vbCrLf)
+            sb.Append("<tr><td>卡&nbsp;类&nbsp;型</TD><td>" & E(row(3)) & "</TD></TR>" & vbCrLf)
         End If
+        sb.Append("</table>" & vbCrLf)
         sb.Append("</body></html>" & vbCrLf)
         Return sb.ToString()
     End Function
@@ -110,17 +99,9 @@ Public Class Sites
 
     Private Function StaticPage(host As String, pathPart As String) As Reply
         Dim rel As String = Uri.UnescapeDataString(pathPart).TrimStart("/"c)
-        If rel = "" OrElse rel.EndsWith("/") Then rel &= "index.html"
-        Dim hostDir As String = Path.GetFullPath(Path.Combine(WwwDir, host))
-        Dim file As String = Path.GetFullPath(Path.Combine(hostDir, rel))
-        ' A path that climbs out of the host's folder is treated as missing.
-        If host = "" OrElse Not file.StartsWith(hostDir & Path.DirectorySeparatorChar) OrElse Not IO.File.Exists(file) Then
-            Return NotFound(pathPart)
-        End If
-        Dim ext As String = Path.GetExtension(file).ToLowerInvariant()
-        Dim type As String = If(ext = ".html" OrElse ext = ".htm", "text/html; charset=utf-8",
-            If(ext = ".txt", "text/plain; charset=utf-8", "application/octet-stream"))
-        Return New Reply With {.Status = 200, .ContentType = type, .Body = IO.File.ReadAllBytes(file)}
+        Dim file As String = Path.Combine(WwwDir, host, rel)
+        If Not IO.File.Exists(file) Then Return NotFound(pathPart)
+        Return New Reply With {.Status = 200, .ContentType = "text/html; charset=utf-8", .Body = IO.File.ReadAllBytes(file)}
     End Function
 
     Private Function NotFound(pathPart As String) As Reply
