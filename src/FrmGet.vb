@@ -244,9 +244,10 @@ Public Class FrmGet
         On Error Resume Next
         Dim SumGetCls As New SumGetCls
         Dim KeyWordfileStr As String = SumGetCls.TextRead(T_KeyWordFilePath)
-        ' The keyword file is split on CRLF, so a 13-line file gives indices 0 to 12. Empty lines
-        ' are skipped but still advance progress and the saved resume point.
-        Dim NZ() As String = Split(KeyWordfileStr, vbCrLf)
+        ' The keyword file is split into lines, so a 13-line file gives indices 0 to 12. CRLF becomes
+        ' LF first: files written under Mono end their lines with LF alone. Empty lines are skipped
+        ' but still advance progress and the saved resume point.
+        Dim NZ() As String = Split(Replace(KeyWordfileStr, vbCrLf, vbLf), vbLf)
         Dim UBoundNum As Integer = UBound(NZ)
 
         If TxtRows >= UBoundNum Then

@@ -13,10 +13,11 @@ Public Class FrmMake
         Dim Li1() As String
         Dim Li2() As String
         KeyList = ""
-        ' A trailing CRLF leaves an empty last element, which the blank checks skip; lines holding
-        ' only spaces are kept.
-        Li1 = Split(TextBox1.Text, vbCrLf)
-        Li2 = Split(TextBox2.Text, vbCrLf)
+        ' Under Mono a typed line ends with LF alone, so CRLF becomes LF before the split. A trailing
+        ' line end leaves an empty last element, which the blank checks skip; lines holding only
+        ' spaces are kept.
+        Li1 = Split(Replace(TextBox1.Text, vbCrLf, vbLf), vbLf)
+        Li2 = Split(Replace(TextBox2.Text, vbCrLf, vbLf), vbLf)
         L1 = 0
         For l = L1 To UBound(Li1)
             If Li1(l) <> "" Then

@@ -17,7 +17,7 @@ Public Class JobTests
 
     Private Function KeywordFile(ByVal ParamArray keywords As String()) As String
         Dim file As String = Path.GetTempFileName()
-        IO.File.WriteAllText(file, String.Join(vbCrLf, keywords) & vbCrLf, Text.Encoding.Default)
+        IO.File.WriteAllText(file, String.Join(vbLf, keywords) & vbLf, Text.Encoding.Default)
         Return file
     End Function
 

@@ -6,8 +6,8 @@ Public Class MakeRegTests
     Public Sub KeywordListPairsEveryTermWithEveryMarker()
         Dim f As FrmMake = Forms.FrmMake
         f.Show()
-        f.TextBox1.Text = "上海 服装公司" & vbCrLf & vbCrLf & "北京 网络公司" & vbCrLf
-        f.TextBox2.Text = "手机" & vbCrLf & "联系手机"
+        f.TextBox1.Text = "上海 服装公司" & vbLf & vbLf & "北京 网络公司" & vbLf
+        f.TextBox2.Text = "手机" & vbLf & "联系手机"
         f.Button3.PerformClick()
         Assert.Equal("上海 服装公司 手机" & vbCrLf & "上海 服装公司 联系手机" & vbCrLf & "北京 网络公司 手机" & vbCrLf & "北京 网络公司 联系手机", f.KeyWordsList.Text)
         f.Close()
