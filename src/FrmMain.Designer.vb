@@ -229,7 +229,6 @@ Partial Class FrmMain
         Me.PageURL.Name = "PageURL"
         Me.PageURL.Size = New System.Drawing.Size(381, 21)
         Me.PageURL.TabIndex = 5
-        Me.PageURL.Text = "http://shop.example/list_{page}.html"
         '
         'Label5
         '
@@ -302,7 +301,6 @@ Partial Class FrmMain
         Me.URLTemp.Name = "URLTemp"
         Me.URLTemp.Size = New System.Drawing.Size(150, 21)
         Me.URLTemp.TabIndex = 10
-        Me.URLTemp.Text = "detail_"
         '
         'Label9
         '
