@@ -46,8 +46,8 @@ Public Class FrmGet
     Delegate Sub AddItemCallback(ByVal StrType As String, ByVal Str1 As String, ByVal Str2 As String)
     ''' <summary>
     ''' Entry point for every change to FrmMain. On a non-UI thread it calls itself again through
-    ''' TextBox1.Invoke, which is synchronous, so the worker waits until the UI thread has finished the
-    ''' update. Once the form is closed that Invoke fails and the update is dropped.
+    ''' TextBox1.Invoke, which is synchronous, so the worker waits until the UI thread has finished
+    ''' the update. Once the form is closed that Invoke fails and the update is dropped.
     ''' </summary>
     Private Sub AddItem(ByVal StrType As String, ByVal Str1 As String, ByVal Str2 As String)
         On Error Resume Next
