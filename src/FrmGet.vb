@@ -39,7 +39,8 @@ Public Class FrmGet
 
     ''' <summary>
     ''' The worker thread. GetGo replaces it on every start or restart, and FormClosing aborts the
-    ''' current one.
+    ''' current one. A worker that is no longer T ends at its next check, as Abort does not end it
+    ''' under Mono.
     ''' </summary>
     Dim T As System.Threading.Thread
 
@@ -258,8 +259,8 @@ Public Class FrmGet
         Dim i As Integer
         For i = TxtRows To UBoundNum
             ' Stop clears the flag: under Mono the abort in FormClosing does not end a thread that
-            ' runs under On Error Resume Next.
-            If StopSearchTrue = False Then Exit Sub
+            ' runs under On Error Resume Next. A watchdog restart replaces T.
+            If StopSearchTrue = False Or T IsNot System.Threading.Thread.CurrentThread Then Exit Sub
             Dim Str As String = NZ(i)
             If Str <> "" Then
                 Call SearchKeyWord(Str)
@@ -289,7 +290,7 @@ Public Class FrmGet
         ' Baidu, for example, starts at 0 with step 10, so T_GetMaxPage=5 fetches pages 0, 10, 20,
         ' 30, 40 and 50. An engine with start 1 and step 1 fetches pages 1 to 5.
         For i = Pages To T_GetMaxPage * PageSetpNum Step PageSetpNum
-            If StopSearchTrue = False Then Exit Sub
+            If StopSearchTrue = False Or T IsNot System.Threading.Thread.CurrentThread Then Exit Sub
             Dim surl As String = Replace(UrlStr, "{page}", CStr(i))
             Call AddItem("状态", Str & vbCrLf, surl)
             Dim sumgetcls1 As New SumGetCls
@@ -350,6 +351,11 @@ Public Class FrmGet
             '执行休眠
             Call sleep()
 
+            ' Reaching this point means a page completed, which resets the watchdog countdown and
+            ' the retry count, also for the last page of a keyword.
+            TimerRunInt = 0
+            ReTurnNum = 1
+
             ' Only Baidu and so.com are checked for a next-page link, and leaving ends the current
             ' keyword only. Other engines always run to the last page value. The marker is
             ' searched in the narrowed body.
@@ -366,10 +372,6 @@ Public Class FrmGet
                     Exit Sub
                 End If
             End If
-            ' Reaching this point means a page completed, which resets the watchdog countdown and
-            ' the retry count.
-            TimerRunInt = 0
-            ReTurnNum = 1
         Next
     End Sub
 
@@ -526,7 +528,8 @@ Public Class FrmGet
     Private Sub TimerRun_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRun.Tick
         On Error Resume Next
         ' TimerRun is enabled from the start and ticks every second. Once TimerRunInt passes 60,
-        ' each further tick raises ReTurnNum until a page completes and resets both counters.
+        ' the tick raises ReTurnNum and restarts the countdown, so the job is restarted once a
+        ' minute until a page completes and resets both counters.
         TimerRunInt += 1
         If TimerRunInt > 60 Then
             ReTurnNum += 1
@@ -535,7 +538,8 @@ Public Class FrmGet
                 Me.Close()
             Else
                 ' A restart reloads the saved row without asking and calls GetGo, which creates a
-                ' new thread starting from that row.
+                ' new thread starting from that row; the old worker ends at its next check.
+                TimerRunInt = 0
                 Call LoadPlan(1)
                 Call GetGo()
             End If

@@ -75,6 +75,34 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub WatchdogRestartsAStalledJobOnceAMinuteAndLeavesAProgressingOneAlone()
+        Dim watchdog As Func(Of String, Reflection.FieldInfo) = Function(name) GetType(FrmGet).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        M.SelectType.SelectedIndex = 0
+        M.SleepPages.Value = 0
+        M.SleepTimes.Value = 2
+        M.TabControl1.SelectedIndex = 0
+
+        ' Each keyword ends on its first page; the countdown nears its end with one retry left.
+        M.KeyWordFilePath.Text = KeywordFile("上海 服装公司 手机号码", "上海 网络公司 手机号码", "杭州 茶叶公司")
+        M.ToolStripButton2.PerformClick()
+        watchdog("TimerRunInt").SetValue(Forms.FrmGet, CShort(57))
+        watchdog("ReTurnNum").SetValue(Forms.FrmGet, CShort(9))
+        Assert.True(Pump(Function() M.ToolStripButton2.Enabled))
+        Assert.StartsWith("任务搜索完成", M.txtbar.Text)
+
+        ' The countdown has run out during a pause, with two retries left: one restart is due.
+        M.KeyWordFilePath.Text = KeywordFile("上海 服装公司 手机号码", "杭州 茶叶公司")
+        M.ToolStripButton2.PerformClick()
+        Pump(Function() M.TextBox1.Text.Contains("暂停"))
+        watchdog("TimerRunInt").SetValue(Forms.FrmGet, CShort(61))
+        watchdog("ReTurnNum").SetValue(Forms.FrmGet, CShort(8))
+        Assert.True(Pump(Function() M.ToolStripButton2.Enabled))
+        Assert.StartsWith("任务搜索完成", M.txtbar.Text)
+        ' The replaced worker ends, so the second keyword is searched once after the restart.
+        Assert.Equal(2, Split(M.TextBox1.Text, "杭州 茶叶公司").Length)
+    End Sub
+
+    <Fact>
     Public Sub PageListScansLinkedPagesOrTheListingPagesThemselves()
         PageList("http://shop.example/list_{page}.html", 1, 2, False)
         Assert.Equal({"13512349999", "13800131234", "13905710088", "13912340011", "15012345555", "15800002222", "15912345678", "17765432100", "18620005678", "18766660001"}, RunJob(1))
