@@ -251,7 +251,7 @@ Public Class FrmGet
         Dim NZ() As String = Split(Replace(KeyWordfileStr, vbCrLf, vbLf), vbLf)
         Dim UBoundNum As Integer = UBound(NZ)
 
-        If TxtRows >= UBoundNum Then
+        If TxtRows > UBoundNum Then
             Call AddItem("完成", "", "")
             Exit Sub
         End If

@@ -72,6 +72,10 @@ Public Class JobTests
             M.SelectType.SelectedIndex = engine
             Assert.Equal({"13905710088", "15012345555"}, RunJob(0))
         Next
+        ' A file of one keyword with no line end.
+        M.KeyWordFilePath.Text = Path.GetTempFileName()
+        File.WriteAllText(M.KeyWordFilePath.Text, "上海 网络公司 手机号码")
+        Assert.Equal({"13905710088", "15012345555"}, RunJob(0))
     End Sub
 
     <Fact>
