@@ -44,8 +44,8 @@ Public Class FrmMake
     End Sub
 
     Private Sub ToTxt()
-        ' Any failing step is passed over and the following steps still run.
-        On Error Resume Next
+        ' A failing step stops the save with a message, and the form stays open with the list.
+        On Error GoTo SaveError
         Dim File As System.IO.Stream
         Dim objIni As SaveFileDialog = New SaveFileDialog
         objIni.Title = "保存为文本格式..."
@@ -69,6 +69,9 @@ Public Class FrmMake
         sw.Close()
         File.Close()
         Me.Close()
+        Exit Sub
+SaveError:
+        MessageBox.Show("保存关键词列表失败：" & Err.Description, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

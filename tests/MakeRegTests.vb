@@ -10,6 +10,13 @@ Public Class MakeRegTests
         f.TextBox2.Text = "手机" & vbLf & "联系手机"
         f.Button3.PerformClick()
         Assert.Equal("上海 服装公司 手机" & vbCrLf & "上海 服装公司 联系手机" & vbCrLf & "北京 网络公司 手机" & vbCrLf & "北京 网络公司 联系手机", f.KeyWordsList.Text)
+
+        ' A save that fails says so and keeps the form open.
+        Captions.Clear()
+        Ui.SaveAs = "/proc/keywords.txt"
+        f.Button2.PerformClick()
+        Assert.Equal({"提示"}, Captions.ToArray())
+        Assert.True(f.Visible)
         f.Close()
     End Sub
 

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Test helper: the program's forms run on the test's thread, so their messages and their
-''' workers' Invoke calls are pumped here; message boxes are answered and their captions kept.
+''' workers' Invoke calls are pumped here; message boxes are answered and their captions kept, and
+''' a save dialog is given SaveAs.
 ''' </summary>
 Module Ui
     Public Captions As New List(Of String)
@@ -15,8 +16,30 @@ Module Ui
         Return done()
     End Function
 
+    ''' <summary>
+    ''' A save dialog that opens gets this file name in its focused box and is confirmed.
+    ''' </summary>
+    Public SaveAs As String
+
+    Private Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each d As Control In AllControls(c)
+                Yield d
+            Next
+        Next
+    End Function
+
     Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick
         For Each f As Form In Application.OpenForms
+            For Each c As Control In AllControls(f)
+                If SaveAs IsNot Nothing AndAlso TypeOf c Is Button AndAlso c.Text = "Save" Then
+                    f.ActiveControl.Text = SaveAs
+                    SaveAs = Nothing
+                    CType(c, Button).PerformClick()
+                    Exit Sub
+                End If
+            Next
             If f.GetType.Name.Contains("MessageBox") Then
                 Captions.Add(f.Text)
                 f.Close()
