@@ -437,14 +437,14 @@ Public Class FrmGet
                     If HtmlStr = "" Then
                         '从百度手机归属地获取
                         tsurl = "https://www.baidu.com/s?wd=" & str2
-                        HtmlStr = GetCls.GetPageCode(tsurl, "Default", 120000, False, "", 0, "", "", "", Nothing)
-                        HtmlStr = GetCls.GetContent(HtmlStr, "<span>手机号码&quot;" & str2 & "&quot;</span>", "</div>", 0)
+                        Dim PageStr As String = GetCls.GetPageCode(tsurl, "Default", 120000, False, "", 0, "", "", "", Nothing)
+                        HtmlStr = GetCls.GetContent(PageStr, "<span>手机号码&quot;" & str2 & "&quot;</span>", "</div>", 0)
                         AreaStr = GetCls.GetContent(HtmlStr, "<span>", "&nbsp;", 0)
                         NumStr = GetCls.GetContent(HtmlStr, "&nbsp;", "&nbsp;&nbsp;", 0)
                         TextStr = GetCls.GetContent(HtmlStr, "&nbsp;&nbsp;", "</span>", 0)
                         TextStr = GetCls.DELSpace(TextStr)
                         If HtmlStr = "" Then
-                            HtmlStr = GetCls.GetContent(HtmlStr, "<span class=""op_fraudphone_addr c-gap-right-small"">", "</span>", 0).Trim
+                            HtmlStr = GetCls.GetContent(PageStr, "<span class=""op_fraudphone_addr c-gap-right-small"">", "</span>", 0).Trim
                             Dim tsar() As String = Split(HtmlStr, " ")
                             AreaStr = tsar(0)
                             NumStr = tsar(1)

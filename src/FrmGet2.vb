@@ -262,17 +262,17 @@ Public Class FrmGet2
                     ' instead.
                     If str = "" Then '采集百度方式
                         URLChk = "https://www.baidu.com/s?wd=" & sitex
-                        str = test.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing)
+                        Dim PageStr As String = test.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing)
                         ' Narrows the page to this number's span; the province comes before the
                         ' first &nbsp;, the city sits between single and double &nbsp;, and the
                         ' card type follows.
-                        str = test.GetContent(str, "<span>手机号码&quot;" & sitex & "&quot;</span>", "</div>", 0)
+                        str = test.GetContent(PageStr, "<span>手机号码&quot;" & sitex & "&quot;</span>", "</div>", 0)
                         DB_city = test.GetContent(str, "<span>", "&nbsp;", 0) '归属地省
                         DB_ctype = test.GetContent(str, "&nbsp;", "&nbsp;&nbsp;", 0) '归属地市
                         地址 = test.GetContent(str, "&nbsp;&nbsp;", "</span>", 0)
                         地址 = test.DELSpace(地址)
                         If str = "" Then
-                            str = test.GetContent(str, "<span class=""op_fraudphone_addr c-gap-right-small"">", "</span>", 0).Trim '归属地
+                            str = test.GetContent(PageStr, "<span class=""op_fraudphone_addr c-gap-right-small"">", "</span>", 0).Trim '归属地
                             Dim str1() As String = Split(str, " ")
                             DB_city = str1(0) '归属地省
                             DB_ctype = str1(1) '归属地市
