@@ -17,29 +17,18 @@ Module Ui
     End Function
 
     ''' <summary>
-    ''' A save dialog that opens gets this file name in its focused box and is confirmed.
+    ''' A save dialog that opens gets this file name in its focused box and is accepted.
     ''' </summary>
     Public SaveAs As String
 
-    Private Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each c As Control In parent.Controls
-            Yield c
-            For Each d As Control In AllControls(c)
-                Yield d
-            Next
-        Next
-    End Function
-
     Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick
         For Each f As Form In Application.OpenForms
-            For Each c As Control In AllControls(f)
-                If SaveAs IsNot Nothing AndAlso TypeOf c Is Button AndAlso c.Text = "Save" Then
-                    f.ActiveControl.Text = SaveAs
-                    SaveAs = Nothing
-                    CType(c, Button).PerformClick()
-                    Exit Sub
-                End If
-            Next
+            If SaveAs IsNot Nothing AndAlso f.AcceptButton IsNot Nothing Then
+                f.ActiveControl.Text = SaveAs
+                SaveAs = Nothing
+                f.AcceptButton.PerformClick()
+                Exit Sub
+            End If
             If f.GetType.Name.Contains("MessageBox") Then
                 Captions.Add(f.Text)
                 f.Close()
