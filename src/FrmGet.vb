@@ -52,6 +52,9 @@ Public Class FrmGet
     ''' </summary>
     Private Sub AddItem(ByVal StrType As String, ByVal Str1 As String, ByVal Str2 As String)
         On Error Resume Next
+        ' After Stop the abort wakes the worker under Mono; an Invoke posted while the form closes
+        ' is never run and would leave the worker waiting for good.
+        If StopSearchTrue = False Then Exit Sub
         If Me.TextBox1.InvokeRequired Then
             Dim d As New AddItemCallback(AddressOf AddItem)
             Me.TextBox1.Invoke(d, New Object() {StrType, Str1, Str2})

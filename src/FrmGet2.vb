@@ -56,6 +56,9 @@ Public Class FrmGet2
     ''' </summary>
     Private Sub AddItem(ByVal StrType As String, ByVal Str1 As String, ByVal Str2 As String)
         On Error Resume Next
+        ' After Stop the abort wakes the worker under Mono; an Invoke posted while the form closes
+        ' is never run and would leave the worker waiting for good.
+        If Mod_Main.StopSearchTrue = False Then : Exit Sub : End If
         If TextBox1.InvokeRequired Then '要实现多线程安全地调用控件必须加入的代码
             Dim Add As New AddItemCallback(AddressOf AddItem)
             TextBox1.Invoke(Add, StrType, Str1, Str2) '通过再次调用自己解决多线程安全问题
