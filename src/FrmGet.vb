@@ -12,7 +12,7 @@ Public Class FrmGet
     Public T_KeyWordFilePath As String
     Public T_SelectType As String
     ''' <summary>
-    ''' Highest page counter fed into the page loop. It is multiplied by PageSetpNum, so the loop's
+    ''' Highest page counter fed into the page loop. It is multiplied by PageStepNum, so the loop's
     ''' upper bound is in the engine's own page units.
     ''' </summary>
     Public T_GetMaxPage As Short
@@ -34,7 +34,7 @@ Public Class FrmGet
     ''' Step between page values: 10 for engines that take a result offset and 1 for engines that
     ''' take a page number. Pages is where the loop starts.
     ''' </summary>
-    Private PageSetpNum As Integer '搜索页数每页增加多少
+    Private PageStepNum As Integer '搜索页数每页增加多少
     Private Pages As Integer
 
     ''' <summary>
@@ -131,7 +131,7 @@ Public Class FrmGet
         T.Abort()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmGet_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         ' With no keyword file set the form loads but does nothing, and no thread or timer is
         ' started here.
@@ -142,10 +142,10 @@ Public Class FrmGet
 
     ''' <summary>
     ''' Restores TxtRows only when the stored file path and engine type both match the current job.
-    ''' Otherwise TxtRows keeps its earlier value. Int=0 asks the user whether to resume, and any
+    ''' Otherwise TxtRows keeps its earlier value. Mode=0 asks the user whether to resume, and any
     ''' other value, as used by the watchdog restart, resumes without asking.
     ''' </summary>
-    Private Sub LoadPlan(ByVal Int As Short)
+    Private Sub LoadPlan(ByVal Mode As Short)
         On Error Resume Next
         Dim dom As New XmlDocument()
         dom.Load(Application.StartupPath & "\DalvaBexPlan.xml")
@@ -153,7 +153,7 @@ Public Class FrmGet
         Dim SelectRows As Integer = CInt(dom.SelectSingleNode("DalvaBex/ItemRows").InnerText)
         Dim SelectType As String = dom.SelectSingleNode("DalvaBex/SelectType").InnerText
         If (T_KeyWordFilePath = SelectFilePath) And (SelectType = T_SelectType) Then
-            If Int = 0 Then
+            If Mode = 0 Then
                 If MessageBox.Show("此任务已经运行过，点[确定]继续上一次采集，点[取消]重新开始采集。", "提示", MessageBoxButtons.OKCancel, _
                 MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.OK Then
                     TxtRows = SelectRows
@@ -171,7 +171,7 @@ Public Class FrmGet
     ''' its three nodes must already exist, because a load failure or a missing node is silently
     ''' skipped.
     ''' </summary>
-    Private Sub SaveToPlan(ByVal int As Integer, ByVal FilePath As String)
+    Private Sub SaveToPlan(ByVal RowNum As Integer, ByVal FilePath As String)
         On Error Resume Next
         Dim doc As New XmlDocument()
         Dim filepath1 As String = Application.StartupPath & "\DalvaBexPlan.xml"
@@ -179,11 +179,11 @@ Public Class FrmGet
         Dim node As XmlNode = doc.SelectSingleNode("DalvaBex/ItemFilePath")
         node.InnerText = FilePath
 
-        Dim Tournament As XmlNode = doc.SelectSingleNode("DalvaBex/SelectType")
-        Tournament.InnerText = T_SelectType
+        Dim SelectType As XmlNode = doc.SelectSingleNode("DalvaBex/SelectType")
+        SelectType.InnerText = T_SelectType
 
         Dim Rows As XmlNode = doc.SelectSingleNode("DalvaBex/ItemRows")
-        Rows.InnerText = CStr(int)
+        Rows.InnerText = CStr(RowNum)
         doc.Save(filepath1)
         doc = Nothing
     End Sub
@@ -200,32 +200,32 @@ Public Class FrmGet
             Case "1.百度(www.baidu.com)"
                 T_SearchUrl = "https://www.baidu.com/s?wd={keyword}&pn={page}&oq={keyword}"
                 EncodingStr = "utf8"
-                PageSetpNum = 10
+                PageStepNum = 10
                 Pages = 0
             Case "2.360搜索(www.so.com)"
                 T_SearchUrl = "https://www.so.com/s?q={keyword}&pn={page}&psid=099eae6cf9750abf87dbd27c0b090855&src=srp_paging&fr=360sou_newhome"
                 EncodingStr = "utf8"
-                PageSetpNum = 1
+                PageStepNum = 1
                 Pages = 1
             Case "3.搜狗搜索(www.sogou.com)"
                 T_SearchUrl = "https://www.sogou.com/web?num=20&query={keyword}&page={page}"
                 EncodingStr = "utf8"
-                PageSetpNum = 1
+                PageStepNum = 1
                 Pages = 1
             Case "4.Bing中国版(cn.bing.com)"
                 T_SearchUrl = "https://cn.bing.com/search?q={keyword}&qs=HS&sc=1-0&cvid=9095E5C0088F4655A6B7975C27C9CCCD&sp=1&first={page}&FORM=PERE1"
                 EncodingStr = "utf8"
-                PageSetpNum = 1
+                PageStepNum = 1
                 Pages = 1
             Case "5.Bing国际版(www.bing.com)"
                 T_SearchUrl = "https://cn.bing.com/search?q={keyword}&qs=ds&FORM=BESBTB&ensearch=1&first={page}"
                 EncodingStr = "utf8"
-                PageSetpNum = 1
+                PageStepNum = 1
                 Pages = 1
             Case "6.谷歌-需翻墙(www.google.com)"
                 T_SearchUrl = "https://www.google.com/search?complete=1&hl=zh-CN&newwindow=1&start={page}&sa=N&filter=0&q={keyword}"
                 EncodingStr = "utf8"
-                PageSetpNum = 10
+                PageStepNum = 10
                 Pages = 0
         End Select
 
@@ -251,8 +251,8 @@ Public Class FrmGet
         ' The keyword file is split into lines, so a 13-line file gives indices 0 to 12. CRLF becomes
         ' LF first: files written under Mono end their lines with LF alone. Empty lines are skipped
         ' but still advance progress and the saved resume point.
-        Dim NZ() As String = Split(Replace(KeyWordfileStr, vbCrLf, vbLf), vbLf)
-        Dim UBoundNum As Integer = UBound(NZ)
+        Dim KeyWords() As String = Split(Replace(KeyWordfileStr, vbCrLf, vbLf), vbLf)
+        Dim UBoundNum As Integer = UBound(KeyWords)
 
         If TxtRows > UBoundNum Then
             Call AddItem("完成", "", "")
@@ -264,7 +264,7 @@ Public Class FrmGet
             ' Stop clears the flag: under Mono the abort in FormClosing does not end a thread that
             ' runs under On Error Resume Next. A watchdog restart replaces T.
             If StopSearchTrue = False Or T IsNot System.Threading.Thread.CurrentThread Then Exit Sub
-            Dim Str As String = NZ(i)
+            Dim Str As String = KeyWords(i)
             If Str <> "" Then
                 Call SearchKeyWord(Str)
             End If
@@ -281,26 +281,24 @@ Public Class FrmGet
     ''' that reset is what tells the timer the job is still progressing.
     ''' </summary>
     Private TimerRunInt As Short = 0
-    Private ReTurnNum As Short = 1
+    Private RetryNum As Short = 1
     Private Sub SearchKeyWord(ByVal Str As String)
         On Error Resume Next
         Dim SumGetCls As New SumGetCls
         ' The keyword is encoded once per keyword. Replace substitutes every {keyword}, which
         ' matters for templates that use it twice.
-        Dim UncodeStr As String = SumGetCls.ChangeURL_gb2312_utf8(Str, EncodingStr)
-        Dim UrlStr As String = Replace(T_SearchUrl, "{keyword}", UncodeStr)
+        Dim EncodedStr As String = SumGetCls.ChangeURL_gb2312_utf8(Str, EncodingStr)
+        Dim UrlStr As String = Replace(T_SearchUrl, "{keyword}", EncodedStr)
         Dim i As Integer
         ' Baidu, for example, starts at 0 with step 10, so T_GetMaxPage=5 fetches pages 0, 10, 20,
         ' 30, 40 and 50. An engine with start 1 and step 1 fetches pages 1 to 5.
-        For i = Pages To T_GetMaxPage * PageSetpNum Step PageSetpNum
+        For i = Pages To T_GetMaxPage * PageStepNum Step PageStepNum
             If StopSearchTrue = False Or T IsNot System.Threading.Thread.CurrentThread Then Exit Sub
             Dim surl As String = Replace(UrlStr, "{page}", CStr(i))
             Call AddItem("状态", Str & vbCrLf, surl)
-            Dim sumgetcls1 As New SumGetCls
-            Dim pagecode As String = ""
-            pagecode = sumgetcls1.GetHtmlCode(surl, EncodingStr, "", "")
+            Dim pagecode As String = SumGetCls.GetHtmlCode(surl, EncodingStr, "", "")
             ' GetPageCode is tried only when GetHtmlCode returns an empty string.
-            If pagecode = "" Then pagecode = sumgetcls1.GetPageCode(surl, EncodingStr, 120000, False, "", 0, "", "", "", Nothing)
+            If pagecode = "" Then pagecode = SumGetCls.GetPageCode(surl, EncodingStr, 120000, False, "", 0, "", "", "", Nothing)
 
             If IFTry Then
                 Call AddItem("状态", Now & " 网址：" & surl & vbCrLf & " 网页源码：===Start1===" & vbCrLf & pagecode & vbCrLf & "===1End===", "")
@@ -349,7 +347,6 @@ Public Class FrmGet
 
             ' ViewMobile splits UrlResult on CRLF and treats each line as one number.
             Call ViewMobile(UrlResult, surl, PageTitle)
-            sumgetcls1 = Nothing
 
             '执行休眠
             Call sleep()
@@ -357,7 +354,7 @@ Public Class FrmGet
             ' Reaching this point means a page completed, which resets the watchdog countdown and
             ' the retry count, also for the last page of a keyword.
             TimerRunInt = 0
-            ReTurnNum = 1
+            RetryNum = 1
 
             ' Only Baidu and so.com are checked for a next-page link, and leaving ends the current
             ' keyword only. Other engines always run to the last page value. The marker is
@@ -531,12 +528,12 @@ Public Class FrmGet
     Private Sub TimerRun_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRun.Tick
         On Error Resume Next
         ' TimerRun is enabled from the start and ticks every second. Once TimerRunInt passes 60,
-        ' the tick raises ReTurnNum and restarts the countdown, so the job is restarted once a
+        ' the tick raises RetryNum and restarts the countdown, so the job is restarted once a
         ' minute until a page completes and resets both counters.
         TimerRunInt += 1
         If TimerRunInt > 60 Then
-            ReTurnNum += 1
-            If ReTurnNum > 9 Then
+            RetryNum += 1
+            If RetryNum > 9 Then
                 FrmMain.txtbar.Text = "停止搜索，重试10次没有结果，请检查网络是否正常。"
                 Me.Close()
             Else

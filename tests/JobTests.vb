@@ -90,7 +90,7 @@ Public Class JobTests
         M.KeyWordFilePath.Text = KeywordFile("上海 服装公司 手机号码", "上海 网络公司 手机号码", "杭州 茶叶公司")
         M.ToolStripButton2.PerformClick()
         watchdog("TimerRunInt").SetValue(Forms.FrmGet, CShort(57))
-        watchdog("ReTurnNum").SetValue(Forms.FrmGet, CShort(9))
+        watchdog("RetryNum").SetValue(Forms.FrmGet, CShort(9))
         Assert.True(Pump(Function() M.ToolStripButton2.Enabled))
         Assert.StartsWith("任务搜索完成", M.txtbar.Text)
 
@@ -99,7 +99,7 @@ Public Class JobTests
         M.ToolStripButton2.PerformClick()
         Pump(Function() M.TextBox1.Text.Contains("暂停"))
         watchdog("TimerRunInt").SetValue(Forms.FrmGet, CShort(61))
-        watchdog("ReTurnNum").SetValue(Forms.FrmGet, CShort(8))
+        watchdog("RetryNum").SetValue(Forms.FrmGet, CShort(8))
         Assert.True(Pump(Function() M.ToolStripButton2.Enabled))
         Assert.StartsWith("任务搜索完成", M.txtbar.Text)
         ' The replaced worker ends, so the second keyword is searched once after the restart.
