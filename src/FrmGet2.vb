@@ -110,8 +110,8 @@ Public Class FrmGet2
         ' Rows still appear when any of these checks fails; only the file write is skipped.
         If Mod_Main.SoftRegTrue = False Or Mod_Main.DalvaBexTrue = False Then : Exit Sub : End If
         If SaveFilePath = "" Then : Exit Sub : End If
-        Dim test As SumGetCls = New SumGetCls
-        test.TextWrite(mobile, SaveFilePath, 1)
+        Dim SumGet As SumGetCls = New SumGetCls
+        SumGet.TextWrite(mobile, SaveFilePath, 1)
     End Sub
 
     Private Sub FrmGet2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -142,28 +142,26 @@ Public Class FrmGet2
 
     Private Sub SearchList() '采集的主程序
         On Error Resume Next
-        Dim i_Start As Integer = StartID
-        Dim i_Over As Integer = OverID
-        Dim HtmlCode, Title1, Str2 As String
+        Dim HtmlCode, Title1, ListUrl As String
         Dim SumGet As SumGetCls
         Dim i As Integer
         ' StepID must be nonzero and point toward OverID; e.g. 1 to 5 step 2 visits 1, 3 and 5.
-        For i = i_Start To i_Over Step StepID '步长
+        For i = StartID To OverID Step StepID '步长
             ' Checked before every page; a False value leaves the loop by Exit Sub, so the
             ' completion message is not sent.
             If Mod_Main.StopSearchTrue = False Then : Exit Sub : End If
-            Str2 = Replace(PageURL, "{page}", CStr(i)) '构建导航页ID实际网址
-            AddItem("状态", Now() & " 导航页网址：" & Str2, "")
+            ListUrl = Replace(PageURL, "{page}", CStr(i)) '构建导航页ID实际网址
+            AddItem("状态", Now() & " 导航页网址：" & ListUrl, "")
             SumGet = New SumGetCls '导航页转换
             ' A non-empty aspcookies2 selects the cookie-carrying fetch; both paths use
             ' PageCharset2.
-            If aspcookies2 <> "" Then : HtmlCode = SumGet.GetHtmlCode(Str2, PageCharset2, aspcookies2, "") : Else : HtmlCode = SumGet.GetPageCode(Str2, PageCharset2, 120000, False, "", 0, "", "", "", Nothing) : End If
+            If aspcookies2 <> "" Then : HtmlCode = SumGet.GetHtmlCode(ListUrl, PageCharset2, aspcookies2, "") : Else : HtmlCode = SumGet.GetPageCode(ListUrl, PageCharset2, 120000, False, "", 0, "", "", "", Nothing) : End If
             Title1 = SumGet.GetContent(HtmlCode, "<title>", "</title>", 0) '标题
             If IFTry = True Then : AddItem("状态", Now() & " 导航页源码：" & vbCrLf & vbCrLf & HtmlCode & vbCrLf & vbCrLf, "") : End If
             If IfGetNextPageUrl = False Then '判断是否采集翻页的地址
-                Call SearchNextPage(HtmlCode, Str2, HrefFlag) '采集翻页得地址
+                Call SearchNextPage(HtmlCode, ListUrl, HrefFlag) '采集翻页得地址
             Else '采集内容页
-                Call ViewMobile(HtmlCode, Str2, Title1)
+                Call ViewMobile(HtmlCode, ListUrl, Title1)
             End If
             ' Listing pages count toward the pause threshold as well as the linked pages.
             Call sleep() '执行判断,判断是否执行暂停
@@ -175,28 +173,27 @@ Public Class FrmGet2
         On Error Resume Next
         If Mod_Main.StopSearchTrue = False Then : Exit Sub : End If
         If HtmlCode = "" Then : Exit Sub : End If
-        Dim HashtableXX As Hashtable
-        Dim bjimg As SumGetCls = New SumGetCls
-        HashtableXX = New Hashtable '采集数据缓存
+        Dim HrefTable As Hashtable '采集数据缓存
+        Dim SumGet As SumGetCls = New SumGetCls
         ' The link table is used by key, so each distinct URL is fetched once per listing page, in
         ' Hashtable order.
-        HashtableXX = bjimg.GetHrefA(HtmlCode, URL, FlagStr)
+        HrefTable = SumGet.GetHrefA(HtmlCode, URL, FlagStr)
         '可以枚举访问数组集合
         Dim de As DictionaryEntry
         Dim PageUrl1, Str1, Title1 As String
-        For Each de In HashtableXX
+        For Each de In HrefTable
             PageUrl1 = CStr(de.Key)
             If PageUrl1 <> "" Then '确定内容页的地址
                 AddItem("状态", Now() & " 特定页网址：" & PageUrl1, "") '显示状态
-                If aspcookies2 <> "" Then : Str1 = bjimg.GetHtmlCode(PageUrl1, PageCharset2, aspcookies2, "") : Else : Str1 = bjimg.GetPageCode(PageUrl1, PageCharset2, 120000, False, "", 0, "", "", "", Nothing) : End If
-                Title1 = bjimg.GetContent(Str1, "<title>", "</title>", 0) '标题
+                If aspcookies2 <> "" Then : Str1 = SumGet.GetHtmlCode(PageUrl1, PageCharset2, aspcookies2, "") : Else : Str1 = SumGet.GetPageCode(PageUrl1, PageCharset2, 120000, False, "", 0, "", "", "", Nothing) : End If
+                Title1 = SumGet.GetContent(Str1, "<title>", "</title>", 0) '标题
                 Call ViewMobile(Str1, PageUrl1, Title1) '处理内容页
                 ' Each linked page counts toward the throttle, so a listing page with many links
                 ' can pause partway through.
                 Call sleep() '执行判断,判断是否执行暂停
             End If
         Next
-        HashtableXX.Clear()
+        HrefTable.Clear()
     End Sub
 
     Private Sub ViewMobile(ByVal HtmlCode1 As String, ByVal url As String, ByVal PageTitle1 As String)
@@ -230,11 +227,10 @@ Public Class FrmGet2
         For Each nextMatch As Match In Regex.Matches(ContentStr, _MRegex)
             Dim sitex As String = nextMatch.Value
             If sitex <> "" Then
-                Dim 地址, DB_city, DB_ctype, 运营商 As String
-                地址 = ""
-                DB_city = ""
+                Dim DB_ctype, DB_province, DB_city As String
                 DB_ctype = ""
-                运营商 = ""
+                DB_province = ""
+                DB_city = ""
                 ' A new connection is opened and closed for each matched number.
                 Dim DBConnString As String = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & MobileDB '连接到数据库
                 Dim DBConn As New OleDbConnection(DBConnString) '创建数据库连接对象
@@ -249,57 +245,56 @@ Public Class FrmGet2
                 While DBReader.Read()
                     ' The first two characters of area become the province and the rest the city,
                     ' e.g. a four-character area splits two and two.
-                    DB_city = Mid(DBReader.GetString(1), 1, 2) '得到地区-省
-                    DB_ctype = Mid(DBReader.GetString(1), 3, Len(DBReader.GetString(1))) '得到地区-市
-                    地址 = DBReader.GetString(2)
+                    DB_province = Mid(DBReader.GetString(1), 1, 2) '得到地区-省
+                    DB_city = Mid(DBReader.GetString(1), 3, Len(DBReader.GetString(1))) '得到地区-市
+                    DB_ctype = DBReader.GetString(2)
                 End While
                 DBReader.Close()
                 DBConn.Close()
                 ' The online lookup runs only when the card type is shorter than two characters,
                 ' for example when no row was found.
-                If Len(地址) < 2 Then
+                If Len(DB_ctype) < 2 Then
                     Dim URLChk As String = "http://www.ip138.com:8080/search.asp?action=mobile&mobile=" & sitex
-                    Dim test As SumGetCls = New SumGetCls '创建或者引用类
-                    Dim str As String = test.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing) '加载源码
+                    Dim str As String = SumGet.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing) '加载源码
                     ' An empty response from the first page switches to the search-results page
                     ' instead.
                     If str = "" Then '采集百度方式
                         URLChk = "https://www.baidu.com/s?wd=" & sitex
-                        Dim PageStr As String = test.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing)
+                        Dim PageStr As String = SumGet.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing)
                         ' Narrows the page to this number's span; the province comes before the
                         ' first &nbsp;, the city sits between single and double &nbsp;, and the
                         ' card type follows.
-                        str = test.GetContent(PageStr, "<span>手机号码&quot;" & sitex & "&quot;</span>", "</div>", 0)
-                        DB_city = test.GetContent(str, "<span>", "&nbsp;", 0) '归属地省
-                        DB_ctype = test.GetContent(str, "&nbsp;", "&nbsp;&nbsp;", 0) '归属地市
-                        地址 = test.GetContent(str, "&nbsp;&nbsp;", "</span>", 0)
-                        地址 = test.DELSpace(地址)
+                        str = SumGet.GetContent(PageStr, "<span>手机号码&quot;" & sitex & "&quot;</span>", "</div>", 0)
+                        DB_province = SumGet.GetContent(str, "<span>", "&nbsp;", 0) '归属地省
+                        DB_city = SumGet.GetContent(str, "&nbsp;", "&nbsp;&nbsp;", 0) '归属地市
+                        DB_ctype = SumGet.GetContent(str, "&nbsp;&nbsp;", "</span>", 0)
+                        DB_ctype = SumGet.DELSpace(DB_ctype)
                         If str = "" Then
-                            str = test.GetContent(PageStr, "<span class=""op_fraudphone_addr c-gap-right-small"">", "</span>", 0).Trim '归属地
+                            str = SumGet.GetContent(PageStr, "<span class=""op_fraudphone_addr c-gap-right-small"">", "</span>", 0).Trim '归属地
                             Dim str1() As String = Split(str, " ")
-                            DB_city = str1(0) '归属地省
-                            DB_ctype = str1(1) '归属地市
+                            DB_province = str1(0) '归属地省
+                            DB_city = str1(1) '归属地市
                         End If
                     Else '采集ip138方式
                         ' Removes commented-out empty cells before the row cells are cut out.
                         str = Replace(str, "<!-- <td></td> -->", "")
-                        DB_city = test.GetContent(str, "<td width=""138"" align=""center"">卡号归属地</TD>", "</TR>", 0)
+                        DB_province = SumGet.GetContent(str, "<td width=""138"" align=""center"">卡号归属地</TD>", "</TR>", 0)
                         ' A second spelling of the header cell is tried, differing in tag case and
                         ' an extra attribute.
-                        If DB_city = "" Then : DB_city = test.GetContent(str, "<TD width=""138"" align=""center"" noswap>卡号归属地</TD>", "</TR>", 0) : End If
-                        ' Order matters: the city is cut from the row text before DB_city is
+                        If DB_province = "" Then : DB_province = SumGet.GetContent(str, "<TD width=""138"" align=""center"" noswap>卡号归属地</TD>", "</TR>", 0) : End If
+                        ' Order matters: the city is cut from the row text before DB_province is
                         ' overwritten with the province.
-                        DB_ctype = test.GetContent(DB_city, "&nbsp;", "</TD>", 0) '归属地市
-                        DB_city = test.GetContent(DB_city, ">", "&nbsp;", 0) '归属地省
-                        DB_city = test.DELHtml(DB_city)
-                        地址 = test.GetContent(str, "卡&nbsp;类&nbsp;型</TD>", "</TR>", 0) '卡类型
+                        DB_city = SumGet.GetContent(DB_province, "&nbsp;", "</TD>", 0) '归属地市
+                        DB_province = SumGet.GetContent(DB_province, ">", "&nbsp;", 0) '归属地省
+                        DB_province = SumGet.DELHtml(DB_province)
+                        DB_ctype = SumGet.GetContent(str, "卡&nbsp;类&nbsp;型</TD>", "</TR>", 0) '卡类型
                         ' Falls back to a lowercase closing tag on the header cell.
-                        If 地址 = "" Then : 地址 = test.GetContent(str, "卡&nbsp;类&nbsp;型</td>", "</TR>", 0) : End If
-                        地址 = test.GetContent(地址, ">", "</TD>", 0)
-                        地址 = test.DELSpace(地址)
+                        If DB_ctype = "" Then : DB_ctype = SumGet.GetContent(str, "卡&nbsp;类&nbsp;型</td>", "</TR>", 0) : End If
+                        DB_ctype = SumGet.GetContent(DB_ctype, ">", "</TD>", 0)
+                        DB_ctype = SumGet.DELSpace(DB_ctype)
                     End If
                 End If
-                AddItem("显示", sitex, 地址 & "|||" & DB_city & "|||" & DB_ctype & "|||" & PageTitle1 & "|||" & url) '显示内容页
+                AddItem("显示", sitex, DB_ctype & "|||" & DB_province & "|||" & DB_city & "|||" & PageTitle1 & "|||" & url) '显示内容页
             End If
         Next
     End Sub
