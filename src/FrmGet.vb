@@ -340,9 +340,9 @@ Public Class FrmGet
             Dim UrlResult As String
             ' If narrowing produced nothing, the number regex falls back to the whole body.
             If tCode = "" Then
-                UrlResult = SumGetCls.GetRegexString(pagecode, _MRegex)
+                UrlResult = SumGetCls.GetRegexString(pagecode, MobileRegex)
             Else
-                UrlResult = SumGetCls.GetRegexString(tCode, _MRegex)
+                UrlResult = SumGetCls.GetRegexString(tCode, MobileRegex)
             End If
 
             ' ViewMobile splits UrlResult on CRLF and treats each line as one number.

@@ -224,7 +224,7 @@ Public Class FrmGet2
         End If
         ' Every match is looked up, repeats included; duplicates are only dropped later in
         ' AddItem.
-        For Each nextMatch As Match In Regex.Matches(ContentStr, _MRegex)
+        For Each nextMatch As Match In Regex.Matches(ContentStr, MobileRegex)
             Dim sitex As String = nextMatch.Value
             If sitex <> "" Then
                 Dim DB_ctype, DB_province, DB_city As String

@@ -1,10 +1,10 @@
 Imports System.Xml
-Imports MSXML2.XMLHTTP
-Imports System.io
+Imports System.IO
 
 Module Mod_Main
     ''' <summary>
-    ''' Set and read by no code in these files.
+    ''' Set by no code in these files. When True, both jobs also write the fetched page sources
+    ''' to the log.
     ''' </summary>
     Public IFTry As Boolean = False
     Public DalvaBexTrue As Boolean = False
@@ -37,7 +37,7 @@ Module Mod_Main
     ''' branch. Every branch spans 11 digits: for example 17 plus one of 135678 plus 8 digits. With
     ''' no anchors, a match can sit inside a longer string.
     ''' </summary>
-    Public _MRegex As String = "((\(\d{3}\))|(\d{3}\-))?13\d{9}|14[579]\d{8}|15\d{9}|166\d{8}|17[135678]\d{8}|18\d{9}|19[89]\d{8}"
+    Public MobileRegex As String = "((\(\d{3}\))|(\d{3}\-))?13\d{9}|14[579]\d{8}|15\d{9}|166\d{8}|17[135678]\d{8}|18\d{9}|19[89]\d{8}"
 
     Public Sub LoadMian()
         Try

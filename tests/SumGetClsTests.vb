@@ -15,8 +15,8 @@ Public Class SumGetClsTests
     <Fact>
     Public Sub GetRegexStringJoinsEveryPhoneNumberByCrLf()
         Dim text As String = "电话13800138000，手机:15012345678 传真 010-12345678 或(021)13912345678。"
-        Assert.Equal({"13800138000", "15012345678", "(021)13912345678"}, Split(G.GetRegexString(text, Mod_Main._MRegex), vbCrLf))
-        Assert.Equal("", G.GetRegexString("无号码", Mod_Main._MRegex))
+        Assert.Equal({"13800138000", "15012345678", "(021)13912345678"}, Split(G.GetRegexString(text, Mod_Main.MobileRegex), vbCrLf))
+        Assert.Equal("", G.GetRegexString("无号码", Mod_Main.MobileRegex))
     End Sub
 
     <Fact>
