@@ -8,7 +8,7 @@ Public Class FrmMake
     ''' space, with terms in the outer loop; 2 terms and 3 markers give 6 lines grouped by term.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim l, L1, L2, k As Integer
+        Dim l, k As Integer
         Dim KeyList As String
         Dim Li1() As String
         Dim Li2() As String
@@ -18,11 +18,9 @@ Public Class FrmMake
         ' spaces are kept.
         Li1 = Split(Replace(TextBox1.Text, vbCrLf, vbLf), vbLf)
         Li2 = Split(Replace(TextBox2.Text, vbCrLf, vbLf), vbLf)
-        L1 = 0
-        For l = L1 To UBound(Li1)
+        For l = 0 To UBound(Li1)
             If Li1(l) <> "" Then
-                L2 = 0
-                For k = L2 To UBound(Li2)
+                For k = 0 To UBound(Li2)
                     If Li2(k) <> "" Then
                         ' The first entry gets no CRLF before it, so the list has no blank leading
                         ' line.
@@ -47,25 +45,21 @@ Public Class FrmMake
         ' A failing step stops the save with a message, and the form stays open with the list.
         On Error GoTo SaveError
         Dim File As System.IO.Stream
-        Dim objIni As SaveFileDialog = New SaveFileDialog
-        objIni.Title = "保存为文本格式..."
-        objIni.Filter = "保存为Txt文本(*txt)|*.txt"
-        objIni.FilterIndex = 0
-        objIni.RestoreDirectory = True
-        objIni.FileName = "搜索关键词列表"
+        Dim dlg As SaveFileDialog = New SaveFileDialog
+        dlg.Title = "保存为文本格式..."
+        dlg.Filter = "保存为Txt文本(*txt)|*.txt"
+        dlg.FilterIndex = 0
+        dlg.RestoreDirectory = True
+        dlg.FileName = "搜索关键词列表"
         ' Cancel leaves the form open; otherwise it closes after writing.
-        If objIni.ShowDialog = DialogResult.Cancel Then
+        If dlg.ShowDialog = DialogResult.Cancel Then
             Exit Sub
         End If
-        File = objIni.OpenFile()
-        ' GetEncoding(0) gives the system's default ANSI code page, and WriteLine adds a final
+        File = dlg.OpenFile()
+        ' Encoding.Default is the system's default ANSI code page, and WriteLine adds a final
         ' CRLF.
-        Dim sw As StreamWriter = New StreamWriter(File, Encoding.GetEncoding(0))
-        Dim str, temp As String
-        str = ""
-        temp = ""
-        temp = KeyWordsList.Text
-        sw.WriteLine(temp)
+        Dim sw As StreamWriter = New StreamWriter(File, Encoding.Default)
+        sw.WriteLine(KeyWordsList.Text)
         sw.Close()
         File.Close()
         Me.Close()
