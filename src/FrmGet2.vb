@@ -225,8 +225,8 @@ Public Class FrmGet2
         ' Every match is looked up, repeats included; duplicates are only dropped later in
         ' AddItem.
         For Each nextMatch As Match In Regex.Matches(ContentStr, MobileRegex)
-            Dim sitex As String = nextMatch.Value
-            If sitex <> "" Then
+            Dim MobileNum As String = nextMatch.Value
+            If MobileNum <> "" Then
                 Dim DB_ctype, DB_province, DB_city As String
                 DB_ctype = ""
                 DB_province = ""
@@ -237,7 +237,7 @@ Public Class FrmGet2
                 Dim DBCommandString As String = "select num,area,t from [list] where num=?"
                 Dim DBCommand As New OleDbCommand(DBCommandString, DBConn)
                 ' The first seven characters are the lookup key; e.g. 13900000000 gives 1390000.
-                DBCommand.Parameters.AddWithValue("@num", Mid(sitex, 1, 7))
+                DBCommand.Parameters.AddWithValue("@num", Mid(MobileNum, 1, 7))
                 DBConn.Open()
                 Dim DBReader As OleDbDataReader = DBCommand.ExecuteReader()
                 ' If several rows match, the last one wins; if none match, all three values stay
@@ -254,17 +254,17 @@ Public Class FrmGet2
                 ' The online lookup runs only when the card type is shorter than two characters,
                 ' for example when no row was found.
                 If Len(DB_ctype) < 2 Then
-                    Dim URLChk As String = "http://www.ip138.com:8080/search.asp?action=mobile&mobile=" & sitex
+                    Dim URLChk As String = "http://www.ip138.com:8080/search.asp?action=mobile&mobile=" & MobileNum
                     Dim str As String = SumGet.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing) '加载源码
                     ' An empty response from the first page switches to the search-results page
                     ' instead.
                     If str = "" Then '采集百度方式
-                        URLChk = "https://www.baidu.com/s?wd=" & sitex
+                        URLChk = "https://www.baidu.com/s?wd=" & MobileNum
                         Dim PageStr As String = SumGet.GetPageCode(URLChk, "Default", 120000, False, "", 0, "", "", "", Nothing)
                         ' Narrows the page to this number's span; the province comes before the
                         ' first &nbsp;, the city sits between single and double &nbsp;, and the
                         ' card type follows.
-                        str = SumGet.GetContent(PageStr, "<span>手机号码&quot;" & sitex & "&quot;</span>", "</div>", 0)
+                        str = SumGet.GetContent(PageStr, "<span>手机号码&quot;" & MobileNum & "&quot;</span>", "</div>", 0)
                         DB_province = SumGet.GetContent(str, "<span>", "&nbsp;", 0) '归属地省
                         DB_city = SumGet.GetContent(str, "&nbsp;", "&nbsp;&nbsp;", 0) '归属地市
                         DB_ctype = SumGet.GetContent(str, "&nbsp;&nbsp;", "</span>", 0)
@@ -294,7 +294,7 @@ Public Class FrmGet2
                         DB_ctype = SumGet.DELSpace(DB_ctype)
                     End If
                 End If
-                AddItem("显示", sitex, DB_ctype & "|||" & DB_province & "|||" & DB_city & "|||" & PageTitle1 & "|||" & url) '显示内容页
+                AddItem("显示", MobileNum, DB_ctype & "|||" & DB_province & "|||" & DB_city & "|||" & PageTitle1 & "|||" & url) '显示内容页
             End If
         Next
     End Sub
